@@ -116,12 +116,20 @@ Public Class FormDriver
     Private Sub AnswerDialogs(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
         For Each dialog As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If dialog Is Form OrElse Not dialog.Visible Then Continue For
-            Dim buttons As List(Of Button) = dialog.Controls.OfType(Of Button)().ToList()
+            Dim buttons As New List(Of Button)
+            Dim pending As New Queue(Of Control)(dialog.Controls.Cast(Of Control)())
+            While pending.Count > 0
+                Dim item As Control = pending.Dequeue()
+                If TypeOf item Is Button Then buttons.Add(DirectCast(item, Button))
+                For Each child As Control In item.Controls
+                    pending.Enqueue(child)
+                Next
+            End While
             Dim field As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Messages.Add(If(field Is Nothing, dialog.Text, CStr(field.GetValue(dialog))))
             Dim wanted As String() = If(Answers.Count > 0, {Answers.Dequeue()}, {"OK", "Yes"})
             Dim chosen As Button = buttons.FirstOrDefault(Function(b) wanted.Contains(b.Text.Replace("&", "")))
-            chosen.PerformClick()
+            If chosen Is Nothing Then dialog.Close() Else chosen.PerformClick()
         Next
     End Sub
 
@@ -133,6 +141,7 @@ Public Class FormDriver
         Form.Dispose()
         Application.DoEvents()
         Directory.Delete(LogFolder, True)
+        File.Delete(SettingsFile())
     End Sub
 
 End Class
