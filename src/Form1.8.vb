@@ -169,6 +169,8 @@ Partial Public Class Form1
                         txtCalibrateCount.Refresh()
                     End If
                 Next
+                ' Polling goes back to the module being read, not the last one calibrated.
+                paramBattery.ADDRESS = strCurrentID - 1
 
                 MsgBox("Temperature calibrated sucessful!", MsgBoxStyle.Information)
 

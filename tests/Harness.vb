@@ -18,7 +18,8 @@ Public Class SerialBus
         Directory.CreateDirectory(m_folder)
         Port = Path.Combine(m_folder, "tty")
         Dim standIn As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ModuleBus.exe")
-        Dim info As New ProcessStartInfo("socat", String.Format("pty,raw,echo=0,link={0} ""EXEC:mono {1} {2}""", Port, standIn, String.Join(" ", modules)))
+        Dim command As String = String.Join(" ", {"mono", standIn}.Concat(modules))
+        Dim info As New ProcessStartInfo("socat", String.Format("pty,raw,echo=0,link={0} ""EXEC:{1}""", Port, command))
         info.UseShellExecute = False
         info.EnvironmentVariables.Remove("LD_PRELOAD")
         m_socat = Process.Start(info)
@@ -41,8 +42,8 @@ End Class
 
 ''' <summary>
 ''' Form1 shown as the program shows it, from a settings file that the test writes first, with
-''' every message box it opens read into Messages and answered: with the next of Answers, else OK
-''' or Yes.
+''' every message box it opens read into Messages, shown to OnMessage, and answered: with the next
+''' of Answers, else OK or Yes.
 ''' </summary>
 Public Class FormDriver
     Implements IDisposable
@@ -50,6 +51,7 @@ Public Class FormDriver
     Public ReadOnly Form As Form1
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Answers As New Queue(Of String)
+    Public OnMessage As Action(Of String)
     Public ReadOnly LogFolder As String
     Private WithEvents m_timer As New Timer With {.Interval = 50}
 
@@ -127,6 +129,7 @@ Public Class FormDriver
             End While
             Dim field As FieldInfo = dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
             Messages.Add(If(field Is Nothing, dialog.Text, CStr(field.GetValue(dialog))))
+            If OnMessage IsNot Nothing Then OnMessage(Messages.Last())
             Dim wanted As String() = If(Answers.Count > 0, {Answers.Dequeue()}, {"OK", "Yes"})
             Dim chosen As Button = buttons.FirstOrDefault(Function(b) wanted.Contains(b.Text.Replace("&", "")))
             If chosen Is Nothing Then dialog.Close() Else chosen.PerformClick()
