@@ -1,5 +1,3 @@
-Imports System.Drawing
-
 Public Class ReadTests
 
     Private Shared ReadOnly FaultColor As Color = Color.FromArgb(166, 45, 56)

@@ -1,6 +1,14 @@
 Public Class StartTests
 
     <Fact>
+    Public Sub TheApplicationMakesForm1ItsMainForm()
+        Dim program As New Global.BatteryDialog.My.MyApplication()
+        GetType(Global.BatteryDialog.My.MyApplication).GetMethod("OnCreateMainForm", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(program, Nothing)
+        Assert.IsType(Of Form1)(program.ApplicationContext.MainForm)
+        program.ApplicationContext.MainForm.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub FirstStartWritesTheDefaultsAndShowsTheProductionWindow()
         Using driver As New FormDriver()
             Dim form As Form1 = driver.Form
