@@ -53,14 +53,16 @@ Public Class FormDriver
     Public ReadOnly Answers As New Queue(Of String)
     Public OnMessage As Action(Of String)
     Public ReadOnly LogFolder As String
+    Private ReadOnly m_settingsFile As String
     Private WithEvents m_timer As New Timer With {.Interval = 50}
 
     ''' <summary>settings: name and value pairs written to ModuleDiagG2.config before the start.</summary>
     Public Sub New(ByVal ParamArray settings As String())
         LogFolder = Path.Combine(Path.GetTempPath(), "log-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(LogFolder)
-        Dim file As String = SettingsFile()
-        If IO.File.Exists(file) Then IO.File.Delete(file)
+        ' A Settings creates the file where it is missing, so the old one goes first.
+        m_settingsFile = New Settings().FilePathAndName
+        File.Delete(m_settingsFile)
         Dim store As New Settings()
         For i As Integer = 0 To settings.Length - 1 Step 2
             store.SetValue(settings(i), settings(i + 1))
@@ -70,10 +72,6 @@ Public Class FormDriver
         Form.Show()
         Application.DoEvents()
     End Sub
-
-    Public Shared Function SettingsFile() As String
-        Return New Settings().FilePathAndName
-    End Function
 
     ''' <summary>Selects the tab page that holds the button, as a user would, and clicks it.</summary>
     Public Sub Click(ByVal button As Button)
@@ -144,7 +142,7 @@ Public Class FormDriver
         Form.Dispose()
         Application.DoEvents()
         Directory.Delete(LogFolder, True)
-        File.Delete(SettingsFile())
+        File.Delete(m_settingsFile)
     End Sub
 
 End Class

@@ -91,23 +91,20 @@ Public Class BatteryModule
         End Get
     End Property
 
-    Private Function AnyCell(ByVal test As Func(Of Integer, Boolean)) As Boolean
-        Return CellVoltages.Any(test)
-    End Function
-
     ' Bits 0 to 11 of the status reply, from the cells, temperatures and balancing.
     Public Function Status() As Integer
         Dim bits As Integer = 0
-        If AnyCell(Function(v) v > 4000) Then bits = bits Or &H1
-        If AnyCell(Function(v) v > 4500) Then bits = bits Or &H2 Or &H400
-        If AnyCell(Function(v) v < 2300) Then bits = bits Or &H4 Or &H400
-        If AnyCell(Function(v) v < 2500) Then bits = bits Or &H8
+        Dim under2v3 As Boolean = CellVoltages.Any(Function(v) v < 2300)
+        If CellVoltages.Any(Function(v) v > 4000) Then bits = bits Or &H1
+        If CellVoltages.Any(Function(v) v > 4500) Then bits = bits Or &H2 Or &H400
+        If under2v3 Then bits = bits Or &H4 Or &H400
+        If CellVoltages.Any(Function(v) v < 2500) Then bits = bits Or &H8
         If CellTemperatures.Any(Function(t) t > 6000) Then bits = bits Or &H10
         If CellTemperatures.Any(Function(t) t > 6500) Then bits = bits Or &H20
         If PcbTemperature > 8000 Then bits = bits Or &H40
         If PcbTemperature > 10000 Then bits = bits Or &H80
         If OscillatorFaults > 0 Then bits = bits Or &H100
-        If AnyCell(Function(v) v < 2300) AndAlso CurrentCentiAmps > 0 Then bits = bits Or &H200
+        If under2v3 AndAlso CurrentCentiAmps > 0 Then bits = bits Or &H200
         If BalanceEnabled AndAlso BalancingCells <> 0 Then bits = bits Or &H800
         Return bits
     End Function
