@@ -194,9 +194,8 @@ Partial Public Class Form1
 
             Try
                 If m_settings.GetValue("CellDiffLimit") = "" Then
-                    ' On this path strStandardVD is not assigned, so TxtVD shows whatever value
-                    ' strStandardVD already held.
                     m_settings.SetValue("CellDiffLimit", "10")
+                    strStandardVD = 10
                 Else
                     strStandardVD = m_settings.GetValue("CellDiffLimit")
                 End If
@@ -323,6 +322,7 @@ Partial Public Class Form1
                 ' The guard keeps TabCal from being added a second time.
                 If boolCalTab = False Then
                     TabBattControl.TabPages.Add(TabCal)
+                    boolCalTab = True
                 End If
 
                 Label7.Visible = True
@@ -350,6 +350,7 @@ Partial Public Class Form1
                 Label6.Visible = True
                 TxtInterval.Visible = True
                 Label8.Visible = True
+                Label26.Visible = True
             End If
 
         Catch ex As Exception
