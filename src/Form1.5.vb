@@ -364,11 +364,12 @@ Partial Public Class Form1
             ' branch stops it. The scan above has already run in both branches.
             If ButtonRead.Text = "Stop Read" Then
                 If Button7.Text = "DataRecording" Then
-                    Button7.Text = "Append record"
+                    Button7.Text = "Single Sample"
                     strCurrentStatus = False
                     Button7.BackColor = System.Drawing.Color.Empty
                 End If
                 If Button4.Text = "Stop Record" Then
+                    Timer2.Enabled = False
                     Button4.Text = "Record Continuously"
                     strCurrentStatus = False
                     Button4.BackColor = System.Drawing.Color.Empty
@@ -514,11 +515,33 @@ Partial Public Class Form1
             End If
 
         Catch GuiEx As Exception
-            ' Every failure that is thrown lands here. The port is closed and the button returns
-            ' to "Start Read", so the next click is a fresh start.
+            ' Every failure that is thrown lands here, on a start or on a stop. The port is closed,
+            ' polling and recording stop and the controls return to their stopped state, so the
+            ' next click is a fresh start.
             paramcom.Close()
+            Timer1.Enabled = False
+            Timer2.Enabled = False
             ButtonRead.Text = "Start Read"
             Button7.Enabled = False
+            Button4.Enabled = False
+            Button4.Text = "Record Continuously"
+            Button4.BackColor = System.Drawing.Color.Empty
+            bttnScan.Enabled = True
+            btnExitCal.Enabled = True
+            Button6.Enabled = False
+            Button2.Enabled = True
+            Button1.Enabled = True
+            Button5.Enabled = True
+            Button3.Enabled = True
+            TxtExtend.Enabled = True
+            TxtPath.Enabled = True
+            CheckBox2.Enabled = False
+            CheckBox3.Enabled = False
+            CheckBox4.Enabled = False
+            CheckBox5.Enabled = False
+            CheckBox6.Enabled = False
+            CheckBox7.Enabled = False
+            Button8.Enabled = False
             ButtonRead.BackColor = System.Drawing.Color.Empty
             MsgBox(GuiEx.Message.ToString, MsgBoxStyle.Critical)
         Finally

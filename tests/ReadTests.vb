@@ -65,6 +65,23 @@ Public Class ReadTests
     End Sub
 
     <Fact>
+    Public Sub StopReadWhenTheModuleIsGoneStillStopsPollingAndFreesTheControls()
+        Using driver As New FormDriver("ProductionConfigurationOption", "False")
+            Dim form As Form1 = driver.Form
+            Dim bus As New SerialBus("1/U1-12XP/2")
+            driver.StartRead(bus.Port, 1)
+            driver.WaitFor(Function() form.TxtSN.Text = "20001")
+            form.CheckBox1.Checked = True
+            bus.Dispose()
+            driver.Click(form.ButtonRead)
+            Assert.Equal({"Incorrect com port selected!", "Open communication port fail"}, driver.Messages.Skip(1))
+            Assert.Equal("Start Read", form.ButtonRead.Text)
+            Assert.False(form.Timer1.Enabled)
+            Assert.Equal({True, True, False, False}, {form.bttnScan.Enabled, form.Button5.Enabled, form.CheckBox2.Enabled, form.Button4.Enabled})
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AnotherModuleIdWhileReadingMovesThePollingAndAnotherPortIsRefused()
         Using bus As New SerialBus("1/U1-12XP/2", "2/UEV-18XP/2"), driver As New FormDriver()
             Dim form As Form1 = driver.Form

@@ -62,6 +62,12 @@ Public Class RecordTests
             Dim rows As Integer = IO.File.ReadAllLines(file).Length
             driver.Run(2.5)
             Assert.Equal(rows, IO.File.ReadAllLines(file).Length)
+            ' Stop Read ends continuous recording too.
+            driver.Click(form.Button4)
+            driver.Click(form.ButtonRead)
+            rows = IO.File.ReadAllLines(file).Length
+            driver.Run(2.5)
+            Assert.Equal(rows, IO.File.ReadAllLines(file).Length)
             Assert.All(IO.File.ReadAllLines(file).Skip(1), Sub(line) Assert.Contains(",U1-12XP Rev. 2,20001,1,", line))
         End Using
     End Sub
