@@ -105,7 +105,7 @@ Partial Public Class Form1
                 recorddata(strfilename)
                 strCurrentStatus = False
                 MsgBox("Record created for module ID " & ComboBoxModuleID.Text, MsgBoxStyle.Information)
-                boolCommnucateflag = True
+                boolCommnucateflag = Not CheckBox1.Checked
                 Try
 
 
@@ -136,11 +136,13 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
+            Button7.BackColor = System.Drawing.Color.Empty
+            Button7.Text = "Single Sample"
             MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
         End Try
 
-        ' Polling is resumed even when recording failed.
-        boolCommnucateflag = True
+        ' Polling is resumed even when recording failed, unless CheckBox1 pauses it.
+        boolCommnucateflag = Not CheckBox1.Checked
     End Sub
 
    
@@ -236,7 +238,7 @@ Partial Public Class Form1
                 Else
                     MsgBox("Lost Communication!", MsgBoxStyle.Information)
                     If Button7.Text = "DataRecording" Then
-                        Button7.Text = "RecordData"
+                        Button7.Text = "Single Sample"
                         strCurrentStatus = False
                         Button7.BackColor = System.Drawing.Color.Empty
                     End If
@@ -471,7 +473,7 @@ Partial Public Class Form1
 
 
                 Catch ex As Exception
-                    ' The outer Catch discards this message. When opening fails, Button7, Button4
+                    ' The outer Catch shows this message. When opening fails, Button7, Button4
                     ' and Timer1 all stay disabled.
                     Throw New Exception("Open communication port fail")
 
@@ -496,7 +498,7 @@ Partial Public Class Form1
             End If
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         Finally
             Cursor = Cursors.Default
         End Try
@@ -633,7 +635,7 @@ Partial Public Class Form1
                 Else
 
                     Button7.BackColor = System.Drawing.Color.Empty
-                    Button7.Text = "Append record"
+                    Button7.Text = "Single Sample"
 
                 End If
 

@@ -13,6 +13,12 @@ Public Class RecordTests
     Public Sub SingleSampleWritesTheProductionLayoutAndMovesToTheNextId()
         Using bus As New SerialBus("1/U1-12XP/2"), driver As New FormDriver()
             ReadUntilPolled(driver, bus, 1)
+            ' A sample that can't be written leaves the button ready for the next one.
+            Directory.Delete(driver.LogFolder)
+            driver.Click(driver.Form.Button7)
+            Assert.Contains("DirectoryNotFoundException", driver.Messages.Last())
+            Assert.Equal("Single Sample", driver.Form.Button7.Text)
+            Directory.CreateDirectory(driver.LogFolder)
             driver.Click(driver.Form.Button7)
             Assert.Contains("Record created for module ID 1", driver.Messages)
             Assert.DoesNotContain("Failed Cell Diff voltage", driver.Messages)
@@ -27,10 +33,15 @@ Public Class RecordTests
 
     <Fact>
     Public Sub SingleSampleInTheEngineeringLayoutWarnsOnFailedSpreadAndMinimum()
-        Using bus As New SerialBus("3/UEV-18XP/2/3300/3420/3390/3410/3405/3380"), driver As New FormDriver("ProductionConfigurationOption", "False")
+        Using bus As New SerialBus("3/UEV-18XP/2/3300/3420/3390/3410/3405/3380"), driver As New FormDriver("ProductionConfigurationOption", "False", "MoveNextIdFlag", "False")
             ReadUntilPolled(driver, bus, 3)
+            driver.Form.CheckBox1.Checked = True
             driver.Click(driver.Form.Button7)
             Assert.Equal({"Record created for module ID 3", "Failed Cell Diff voltage", "Failed Min cell block voltage"}, driver.Messages.Skip(1).Take(3))
+            ' The sample leaves polling paused.
+            driver.Form.TxtStatusV1.Text = "paused"
+            driver.Run(1.5)
+            Assert.Equal("paused", driver.Form.TxtStatusV1.Text)
             Dim lines As String() = File.ReadAllLines(Directory.GetFiles(driver.LogFolder, "*.CSV").Single())
             Assert.Equal(Header & ",VrefN,VrefP,GainN,GainP,SOC(%),FwRev Date,FwRev,Error Code,Balance Status", lines(0))
             Assert.EndsWith(",3,2510,2520,2530,2540,2550,2560,2950,1.5,3300,3420,3390,3410,3405,3380,120,10,FAIL,3300,3335,FAIL,3420,20305,1200,2500,1000,1003,87.5,2016-11-16,2.12,No Error!,Enabled", lines(1))
