@@ -8,7 +8,7 @@
 ' Requests carry no payload but these: SendTempData (int16, 0.01 C), SetID (uint8, the new
 ' address) and BatteryBalanceSend (uint8, cells 1 to 6 in bits 0 to 5). Wakeup is sent to
 ' address 255. Modules don't answer Wakeup, EnterCalibrationMode, ExitCalibrationMode,
-' SendTempData, CalibrateTemp and SetID.
+' SendTempData and CalibrateTemp.
 '
 ' Commands and reply payloads (reply length = payload + 3):
 ' &H01 Wakeup                none
@@ -42,8 +42,10 @@
 ' &H20 OpenbalancingRead     3: balance setting after the command, 2 unused
 ' &H21 StopbalancingRead     3: as OpenbalancingRead
 ' &H22 BatteryBalanceSend    5: cells being balanced after the command, 4 unused
-' &H30 EnterCalibrationMode, &H31 ExitCalibrationMode, &H32 SendTempData, &H33 CalibrateTemp,
-' &H34 SetID                 no reply
+' &H30 EnterCalibrationMode, &H31 ExitCalibrationMode, &H32 SendTempData, &H33 CalibrateTemp
+'                            no reply
+' &H34 SetID                 6: as ModelReadSend, from the new address; a module that is not
+'                             in calibration mode keeps its address and doesn't answer
 Public Class Communication
 
     Private Const BroadcastAddress As Byte = &HFF
@@ -352,10 +354,10 @@ Public Class Communication
     End Function
 
     ''' <summary>
-    ''' True when the frame is a model reply from the address the last SetID moved the module to.
+    ''' True when the frame is the SetID reply from the address the last SetID moved the module to.
     ''' </summary>
     Public Function VerifySetID(ByVal reply As Byte()) As Boolean
-        Return Payload(reply, m_newAddress, CmdModelRead, 9) IsNot Nothing
+        Return Payload(reply, m_newAddress, CmdSetID, 9) IsNot Nothing
     End Function
 
     Public Function VoltReturn(ByVal reply As Byte()) As Boolean

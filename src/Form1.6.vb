@@ -420,18 +420,19 @@ Partial Public Class Form1
             Catch ex As Exception
                 Throw New Exception("Open communication port fail")
             End Try
-            ' Any exception here is swallowed. The change is blocked only when the new address
-            ' actually answers, that is, when Read returns something other than -1.
+            ' The change is blocked when the current ID does not answer (Read gives -1), and when
+            ' the new ID does.
             Try
                 ' IDs in the combo boxes count from 1, while ADDRESS counts from 0. For example,
                 ' ID 3 gives ADDRESS 2. The text is converted to a number implicitly, so
                 ' non-numeric text throws here and is reported as a missing module.
                 paramBattery.ADDRESS = ComboBoxModuleID.Text - 1
                 paramcom.Write(paramBattery.ModelReadSend())
-                If paramcom.Read(9) <> -1 Then
-
+                If paramcom.Read(9) = -1 Then
+                    Throw New Exception("No reply")
                 End If
             Catch ex As Exception
+                paramcom.Close()
                 MsgBox("Module ID " + ComboBoxModuleID.Text + " does not exist!", MsgBoxStyle.Critical)
                 Exit Sub
             End Try
@@ -439,6 +440,7 @@ Partial Public Class Form1
                 paramBattery.ADDRESS = ComboBoxNewID.Text - 1
                 paramcom.Write(paramBattery.ModelReadSend())
                 If paramcom.Read(9) <> -1 Then
+                    paramcom.Close()
                     MsgBox("Module ID " + ComboBoxNewID.Text + " already exists,ID NOT CHANGED!", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
@@ -488,14 +490,17 @@ Partial Public Class Form1
             ' therefore takes the "ID NOT changed" branch.
             If ComboBoxNewID.Text <> Nothing Then
                 ' The 50 ms pauses keep the enter-calibration, set-ID and exit-calibration writes
-                ' apart. ADDRESS is moved to the new ID before the exit write, so that write and
-                ' later reads target the renamed module.
+                ' apart. The module must answer the set-ID command from its new ID, or the change
+                ' is reported as failed. ADDRESS is moved to the new ID before the exit write, so
+                ' that write and later reads target the renamed module.
                 paramcom.Write(paramBattery.EnterCalibrationMode)
                 Thread.Sleep(50)
                 paramcom.Write(paramBattery.SetID(ComboBoxNewID.Text))
                 Thread.Sleep(50)
+                If paramcom.Read(9) = -1 OrElse Not paramBattery.VerifySetID(paramcom.InputStream) Then
+                    Throw New Exception("Set ID not confirmed")
+                End If
                 ComboBoxModuleID.Text = ComboBoxNewID.Text
-                paramBattery.VerifySetID(paramcom.InputStream)
                 paramBattery.ADDRESS = Val(ComboBoxNewID.Text) - 1
                 Thread.Sleep(50)
                 paramcom.Write(paramBattery.ExitCalibrationMode)

@@ -53,6 +53,12 @@ Public Class BusTests
             driver.Click(form.Button5)
             Assert.Equal("Module ID 2 already exists,ID NOT CHANGED!", driver.Messages.Last())
             Assert.Equal({2, 4}, Answering(bus.Port, 1, 2, 4))
+
+            form.ComboBoxModuleID.Text = "7"
+            form.ComboBoxNewID.Text = "5"
+            driver.Click(form.Button5)
+            Assert.Equal("Module ID 7 does not exist!", driver.Messages.Last())
+            Assert.Equal({2, 4}, Answering(bus.Port, 2, 4, 5, 7))
         End Using
     End Sub
 

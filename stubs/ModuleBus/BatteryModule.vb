@@ -196,7 +196,10 @@ Public Class BatteryModule
                     Calibrations += 1
                 End If
             Case &H34
-                If CalibrationMode Then Address = payload(0)
+                If CalibrationMode Then
+                    Address = payload(0)
+                    Return Reply(command, 6, data, ModelType, HardwareRevision)
+                End If
         End Select
         Return Nothing
     End Function
