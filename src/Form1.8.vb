@@ -132,7 +132,7 @@ Partial Public Class Form1
                 ' Module IDs in the combo boxes are 1-based and bus addresses are 0-based, so From
                 ' 1 To 3 covers addresses 0, 1 and 2.
                 For address = Int(cmbIDFrom.Text) - 1 To Int(cmbIDTo.Text) - 1
-                    bln = True
+                    bln = False
 
                     Try
                         paramBattery.ADDRESS = address
@@ -141,7 +141,7 @@ Partial Public Class Form1
                             bln = True
                         End If
                     Catch
-                        Exit Sub
+                        Throw
                     End Try
 
                     If bln = True Then
@@ -153,7 +153,8 @@ Partial Public Class Form1
                         ReadBatteryTemperatureVerify(paramcom, paramBattery)
                         ' The accepted band is the reference plus or minus 1 C, in 0.01 C units.
                         ' For a reference of 25 that is 2400 to 2600. Outside it, the four-frame
-                        ' sequence is sent three more times and the reading is not checked again.
+                        ' sequence is sent three more times and the reading is checked again; still
+                        ' outside, the run stops and reports the failure.
                         If CDbl(strPCBATempVerify) > Val(Val(TxtCalTemp.Text) + 1) * 100 Or CDbl(strPCBATempVerify) < Val(Val(TxtCalTemp.Text) - 1) * 100 Then 'Calibration checks
                             Dim i As Integer
                             For i = 0 To 2
@@ -162,6 +163,10 @@ Partial Public Class Form1
                                 paramcom.Write(paramBattery.CalibrateTemp(address))
                                 paramcom.Write(paramBattery.ExitCalibrationMode(address))
                             Next i
+                            ReadBatteryTemperatureVerify(paramcom, paramBattery)
+                            If CDbl(strPCBATempVerify) > Val(Val(TxtCalTemp.Text) + 1) * 100 Or CDbl(strPCBATempVerify) < Val(Val(TxtCalTemp.Text) - 1) * 100 Then
+                                Throw New Exception("Temperature calibration Failed!")
+                            End If
                         End If
                         ' This shows the 1-based ID just finished, not a count of modules. The two
                         ' match only when the range starts at 1.

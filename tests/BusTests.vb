@@ -121,6 +121,14 @@ Public Class BusTests
             driver.Click(form.Button6)
             Assert.Equal("ID From can't be greater than ID To!", driver.Messages.Last())
 
+            ' 60 C is too far from the sensor's 29.5 C: the module refuses, and the check says so.
+            form.TxtCalTemp.Text = "60"
+            form.cmbIDFrom.Text = "1"
+            form.cmbIDTo.Text = "1"
+            driver.Click(form.Button6)
+            Assert.Equal("Temperature calibration Failed!", driver.Messages.Last())
+
+            form.TxtCalTemp.Text = "25"
             form.cmbIDFrom.Text = "1"
             form.cmbIDTo.Text = "2"
             driver.Click(form.Button6)

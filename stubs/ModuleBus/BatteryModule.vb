@@ -191,7 +191,8 @@ Public Class BatteryModule
                 m_reference = (CInt(payload(0)) << 8) Or payload(1)
                 If m_reference >= &H8000 Then m_reference -= &H10000
             Case &H33
-                If CalibrationMode Then
+                ' A correction of more than 10 C is refused: a sensor that far off is faulty.
+                If CalibrationMode AndAlso Math.Abs(m_reference - PcbSensor) <= 1000 Then
                     PcbOffset = m_reference - PcbSensor
                     Calibrations += 1
                 End If
