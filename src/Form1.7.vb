@@ -242,6 +242,11 @@ Partial Public Class Form1
                         strCurrentStatus = False
                         Button7.BackColor = System.Drawing.Color.Empty
                     End If
+                    If Button4.Text = "Stop Record" Then
+                        Timer2.Enabled = False
+                        Button4.Text = "Record Continuously"
+                        Button4.BackColor = System.Drawing.Color.Empty
+                    End If
 
                     Button7.Enabled = False
                     Button4.Enabled = False

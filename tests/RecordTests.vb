@@ -73,13 +73,21 @@ Public Class RecordTests
             Dim rows As Integer = IO.File.ReadAllLines(file).Length
             driver.Run(2.5)
             Assert.Equal(rows, IO.File.ReadAllLines(file).Length)
-            ' Stop Read ends continuous recording too.
+            ' Stop Read ends continuous recording too, and so does lost communication.
             driver.Click(form.Button4)
             driver.Click(form.ButtonRead)
             rows = IO.File.ReadAllLines(file).Length
             driver.Run(2.5)
             Assert.Equal(rows, IO.File.ReadAllLines(file).Length)
             Assert.All(IO.File.ReadAllLines(file).Skip(1), Sub(line) Assert.Contains(",U1-12XP Rev. 2,20001,1,", line))
+            ReadUntilPolled(driver, bus, 1)
+            driver.Click(form.Button4)
+            form.ComboBoxModuleID.Text = "5"
+            driver.WaitFor(Function() form.ButtonRead.Text = "Start Read")
+            Assert.Equal("Record Continuously", form.Button4.Text)
+            rows = IO.File.ReadAllLines(file).Length
+            driver.Run(2.5)
+            Assert.Equal(rows, IO.File.ReadAllLines(file).Length)
         End Using
     End Sub
 
