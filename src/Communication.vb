@@ -104,8 +104,8 @@ Public Class Communication
     Public Property SN As Long
     Public Property SOC As Double
     Public Property CURRENT As Double
-    Public Property VerfN As Integer
-    Public Property VerfP As Integer
+    Public Property VrefN As Integer
+    Public Property VrefP As Integer
     Public Property GainN As Integer
     Public Property GainP As Integer
     Public Property Bal_Cell_1 As Boolean
@@ -116,8 +116,8 @@ Public Class Communication
     Public Property Bal_Cell_6 As Boolean
 
     Public Property Revision As String = ""
-    Public Property Version As String = ""
-    Public Property BuildRevision As String = ""
+    Public Property FirmwareDate As String = ""
+    Public Property FirmwareTime As String = ""
 
     Public Property WattHour As Long
 
@@ -410,8 +410,8 @@ Public Class Communication
         Bal_Cell_4 = (cells And 8) <> 0
         Bal_Cell_5 = (cells And 16) <> 0
         Bal_Cell_6 = (cells And 32) <> 0
-        VerfN = U16(data, 11)
-        VerfP = U16(data, 13)
+        VrefN = U16(data, 11)
+        VrefP = U16(data, 13)
         GainN = U16(data, 15)
         GainP = U16(data, 17)
         Return True
@@ -430,8 +430,8 @@ Public Class Communication
         Dim data As Byte() = Payload(reply, CmdVersionRead, 51)
         If data Is Nothing Then Return False
         Revision = Text(data, 0, 16)
-        Version = Text(data, 16, 16)
-        BuildRevision = Text(data, 32, 16)
+        FirmwareDate = Text(data, 16, 16)
+        FirmwareTime = Text(data, 32, 16)
         Return True
     End Function
 

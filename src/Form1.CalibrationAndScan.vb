@@ -38,7 +38,7 @@ Partial Public Class Form1
                     ' The non-production layout has four extra columns (VrefN, VrefP, GainN,
                     ' GainP) before SOC. Rows written by recorddata have to match whichever header
                     ' was chosen here.
-                    If boolProductionConfigurationFalg = True Then
+                    If boolProductionConfigurationFlag = True Then
                         strFileHead = strFileHead + ",SOC(%),FwRev Date,FwRev,Error Code,Balance Status"
                     Else
                         strFileHead = strFileHead + ",VrefN,VrefP,GainN,GainP,SOC(%),FwRev Date,FwRev,Error Code,Balance Status"
@@ -56,7 +56,7 @@ Partial Public Class Form1
                 End Try
             End If
             recorddata(strContinuousfilename)
-            strCurrentStatus = False
+            boolCurrentStatus = False
         Catch ex As Exception
             ' Any failure stops recording, so the error is not reported again on every tick. The
             ' button text is reset to match.
@@ -88,7 +88,7 @@ Partial Public Class Form1
                 Exit Sub
             End If
 
-            Dim strCelsius As Char
+            Dim c As Char
             Dim strNumber As String
             strNumber = TxtCalTemp.Text.ToString
 
@@ -96,8 +96,8 @@ Partial Public Class Form1
             ' Only digit characters pass, so negative and fractional reference temperatures are
             ' refused here.
             For ix = 0 To strNumber.Length - 1
-                strCelsius = strNumber.Chars(ix)
-                If Char.IsNumber(strCelsius) = False Then
+                c = strNumber.Chars(ix)
+                If Char.IsNumber(c) = False Then
                     MsgBox("Enter temperature in whole C only", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
@@ -205,7 +205,7 @@ Partial Public Class Form1
         Try
             bttnScan.Enabled = False
             btnExitCal.Enabled = False
-            strID = 0
+            intID = 0
             If ComboBoxCOM.Text.Trim = "" Then
                 MsgBox("Please select COM port first!", MsgBoxStyle.Critical)
                 btnExitCal.Enabled = True
@@ -237,10 +237,10 @@ Partial Public Class Form1
                     paramcom.Write(paramBattery.ModelReadSend())
                     If paramcom.Read(9) <> -1 Then
                         If paramBattery.ModelReadReturn(paramcom.InputStream) = True Then
-                            ' strID was reset to 0 above, and adding a numeric string to an
-                            ' Integer adds the numbers, so strID ends up as the 1-based ID. For
+                            ' intID was reset to 0 above, and adding a numeric string to an
+                            ' Integer adds the numbers, so intID ends up as the 1-based ID. For
                             ' example, address 4 gives 5.
-                            strID = strID + (address + 1).ToString
+                            intID = intID + (address + 1).ToString
                             m_model = paramBattery.MODEL
                             Exit For
                         End If
@@ -255,8 +255,8 @@ Partial Public Class Form1
             If address = 241 Then
                 MsgBox("No Battery Found")
             Else
-                MsgBox("Battery is a " & m_model & " with an ID of " & strID)
-                Me.ComboBoxModuleID.Text = strID
+                MsgBox("Battery is a " & m_model & " with an ID of " & intID)
+                Me.ComboBoxModuleID.Text = intID
             End If
 
             btnExitCal.Enabled = True
@@ -376,7 +376,7 @@ Partial Public Class Form1
                     If paramcom.Read(51) <> -1 Then
                         If paramBattery.BatteryVersionReturn(paramcom.InputStream) = True Then
                             BatterySysGrid.Item(3, intIndex).Value = paramBattery.Revision
-                            BatterySysGrid.Item(4, intIndex).Value = paramBattery.Version
+                            BatterySysGrid.Item(4, intIndex).Value = paramBattery.FirmwareDate
                         End If
                     End If
 
@@ -510,7 +510,7 @@ Partial Public Class Form1
                     If paramcom.Read(51) <> -1 Then
                         If paramBattery.BatteryVersionReturn(paramcom.InputStream) = True Then
                             BatterySysGrid.Item(3, intIndex).Value = paramBattery.Revision
-                            BatterySysGrid.Item(4, intIndex).Value = paramBattery.Version
+                            BatterySysGrid.Item(4, intIndex).Value = paramBattery.FirmwareDate
                         End If
                     End If
 

@@ -195,46 +195,46 @@ Partial Public Class Form1
             Try
                 If m_settings.GetValue("CellDiffLimit") = "" Then
                     m_settings.SetValue("CellDiffLimit", "10")
-                    strStandardVD = 10
+                    intStandardVD = 10
                 Else
-                    strStandardVD = m_settings.GetValue("CellDiffLimit")
+                    intStandardVD = m_settings.GetValue("CellDiffLimit")
                 End If
             Catch ex As Exception
                 m_settings.SetValue("CellDiffLimit", "10")
-                strStandardVD = 10
+                intStandardVD = 10
             End Try
 
 
-            TxtVD.Text = strStandardVD
+            TxtVD.Text = intStandardVD
 
             Try
                 If m_settings.GetValue("CellMinLimit") = "" Then
                     m_settings.SetValue("CellMinLimit", "3335")
-                    strStandardCellMin = 3335
+                    intStandardCellMin = 3335
                 Else
-                    strStandardCellMin = m_settings.GetValue("CellMinLimit")
+                    intStandardCellMin = m_settings.GetValue("CellMinLimit")
                 End If
             Catch ex As Exception
                 m_settings.SetValue("CellMinLimit", "3335")
-                strStandardCellMin = 3335
+                intStandardCellMin = 3335
             End Try
 
 
-            txtVcellMinLimit.Text = strStandardCellMin
+            txtVcellMinLimit.Text = intStandardCellMin
 
             Try
                 If m_settings.GetValue("CellMaxLimit") = "" Then
                     m_settings.SetValue("CellMaxLimit", "3650")
-                    strStandardCellMax = 3650
+                    intStandardCellMax = 3650
                 Else
-                    strStandardCellMax = m_settings.GetValue("CellMaxLimit")
+                    intStandardCellMax = m_settings.GetValue("CellMaxLimit")
                 End If
             Catch ex As Exception
                 m_settings.SetValue("CellMaxLimit", "3650")
-                strStandardCellMax = 3650
+                intStandardCellMax = 3650
             End Try
 
-            txtVcellMaxLimit.Text = strStandardCellMax
+            txtVcellMaxLimit.Text = intStandardCellMax
 
 
             Try
@@ -254,18 +254,18 @@ Partial Public Class Form1
             Try
                 If m_settings.GetValue("ProductionConfigurationOption") = "" Then
                     m_settings.SetValue("ProductionConfigurationOption", "True")
-                    boolProductionConfigurationFalg = True
+                    boolProductionConfigurationFlag = True
                 Else
                     ' Same conversion rule as MoveNextIdFlag: unreadable text falls back to
                     ' production mode and is saved as "True".
-                    boolProductionConfigurationFalg = m_settings.GetValue("ProductionConfigurationOption")
+                    boolProductionConfigurationFlag = m_settings.GetValue("ProductionConfigurationOption")
                 End If
             Catch ex As Exception
                 m_settings.SetValue("ProductionConfigurationOption", "True")
-                boolProductionConfigurationFalg = True
+                boolProductionConfigurationFlag = True
             End Try
 
-            If boolProductionConfigurationFalg = True Then
+            If boolProductionConfigurationFlag = True Then
                 Label26.Visible = False
             End If
 
@@ -280,12 +280,12 @@ Partial Public Class Form1
             Next
 
             strModuleV = ""
-            strCellVoltDiff = 0
-            strCellVoltMin = 0
+            intCellVoltDiff = 0
+            intCellVoltMin = 0
             strVoltDiffStatus = ""
             strVoltMinStatus = ""
 
-            If boolProductionConfigurationFalg = True Then
+            If boolProductionConfigurationFlag = True Then
                 ' boolCalTab tracks whether TabCal is currently in the tab control. Checking it
                 ' keeps the tab from being removed twice when this refresh runs again.
                 If boolCalTab = True Then

@@ -34,7 +34,7 @@ Partial Public Class Form1
             ' With the flag False, Timer1 skips the full poll and only calls
             ' ReadBatterySocRefresh. The form's text boxes therefore stay unchanged while the row
             ' is written.
-            boolCommnucateflag = False
+            boolCommunicateFlag = False
 
             If Button7.Text = "Single Sample" Then
 
@@ -73,7 +73,7 @@ Partial Public Class Form1
                             strline = strline & ",mVcell1,mVcell2,mVcell3,mVcell4,mVcell5,mVcell6,CellDiff(mV),CellDiff Test Limit(mV),CellDiff Status,VcellMin(mV),VcellMin Test Limit(mV),VcellMin Status,VcellMax(mv),ModuleVoltage(mV)"
                             ' The production layout drops the four VrefN, VrefP, GainN and GainP
                             ' columns, and recorddata drops the same four.
-                            If boolProductionConfigurationFalg Then
+                            If boolProductionConfigurationFlag Then
 
                                 strline = strline & ",SOC(%),FwRev Date,FwRev,Error Code,Balance Status"
 
@@ -103,22 +103,22 @@ Partial Public Class Form1
 
                 End If
                 recorddata(strfilename)
-                strCurrentStatus = False
+                boolCurrentStatus = False
                 MsgBox("Record created for module ID " & ComboBoxModuleID.Text, MsgBoxStyle.Information)
-                boolCommnucateflag = Not CheckBox1.Checked
+                boolCommunicateFlag = Not CheckBox1.Checked
                 Try
 
 
                     ' Any exception in these limit checks is swallowed, so the button is always
                     ' reset below.
-                    If strCellVoltDiff > strStandardVD Then
+                    If intCellVoltDiff > intStandardVD Then
                         MsgBox("Failed Cell Diff voltage", MsgBoxStyle.Critical)
 
 
                     End If
 
 
-                    If strCellVoltMin < strStandardCellMin Then
+                    If intCellVoltMin < intStandardCellMin Then
                         MsgBox("Failed Min cell block voltage", MsgBoxStyle.Critical)
 
                     End If
@@ -142,13 +142,13 @@ Partial Public Class Form1
         End Try
 
         ' Polling is resumed even when recording failed, unless CheckBox1 pauses it.
-        boolCommnucateflag = Not CheckBox1.Checked
+        boolCommunicateFlag = Not CheckBox1.Checked
     End Sub
 
    
 
     Private Sub Timer1_Tick_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        If boolCommnucateflag Then
+        If boolCommunicateFlag Then
             Try
 
 
@@ -231,7 +231,7 @@ Partial Public Class Form1
 
             Catch ex As Exception
                 Timer1.Enabled = False
-                boolCommnucateflag = False
+                boolCommunicateFlag = False
                 ' Lost communication is reported and the UI reset only while reading was active.
                 If ButtonRead.Text = "Start Read" Then
 
@@ -239,7 +239,7 @@ Partial Public Class Form1
                     MsgBox("Lost Communication!", MsgBoxStyle.Information)
                     If Button7.Text = "DataRecording" Then
                         Button7.Text = "Single Sample"
-                        strCurrentStatus = False
+                        boolCurrentStatus = False
                         Button7.BackColor = System.Drawing.Color.Empty
                     End If
                     If Button4.Text = "Stop Record" Then
@@ -303,18 +303,18 @@ Partial Public Class Form1
 
                     ' The three commas hold a separator plus empty cell 5 and cell 6 fields. This
                     ' keeps a 4-cell row aligned with the six-cell header.
-                    strline = strline & "," & TxtStatusV1.Text & "," & TxtStatusV2.Text & "," & TxtStatusV3.Text & "," & TxtStatusV4.Text & ",,," & strCellVoltDiff.ToString & "," & TxtVD.Text & "," _
+                    strline = strline & "," & TxtStatusV1.Text & "," & TxtStatusV2.Text & "," & TxtStatusV3.Text & "," & TxtStatusV4.Text & ",,," & intCellVoltDiff.ToString & "," & TxtVD.Text & "," _
                     & strVoltDiffStatus & "," & txtCellMin.Text & "," _
-                    & strStandardCellMin.ToString & "," & strVoltMinStatus & "," & txtCellMax.Text & "," & TxtStatusMV.Text & ""
+                    & intStandardCellMin.ToString & "," & strVoltMinStatus & "," & txtCellMax.Text & "," & TxtStatusMV.Text & ""
                 ElseIf strVoltNO = 6 Then
 
                     strline = strline & "," & TxtStatusV1.Text & "," & TxtStatusV2.Text & "," & TxtStatusV3.Text & "," & TxtStatusV4.Text & "," & TxtStatusV5.Text & "," _
-                    & TxtStatusV6.Text & "," & strCellVoltDiff.ToString & "," & TxtVD.Text & "," _
+                    & TxtStatusV6.Text & "," & intCellVoltDiff.ToString & "," & TxtVD.Text & "," _
                     & strVoltDiffStatus & "," & txtCellMin.Text & "," _
-                    & strStandardCellMin.ToString & "," & strVoltMinStatus & "," & txtCellMax.Text & "," & TxtStatusMV.Text & ""
+                    & intStandardCellMin.ToString & "," & strVoltMinStatus & "," & txtCellMax.Text & "," & TxtStatusMV.Text & ""
                 End If
 
-                If boolProductionConfigurationFalg Then
+                If boolProductionConfigurationFlag Then
                     strline = strline & "," & TxtSOC.Text & "," & Txtdate.Text & "," & TxtRev.Text & "," & TxtError.Text & "," & TxtBalance.Text & ""
 
                 Else
@@ -418,7 +418,7 @@ Partial Public Class Form1
                     Timer2.Enabled = False
                 End If
 
-                ' Unchecking raises CheckBox1_CheckedChanged, which sets boolCommnucateflag back
+                ' Unchecking raises CheckBox1_CheckedChanged, which sets boolCommunicateFlag back
                 ' to True.
                 If CheckBox1.Checked Then
                     CheckBox1.Checked = False
@@ -493,7 +493,7 @@ Partial Public Class Form1
 
                 End If
 
-                boolCommnucateflag = True
+                boolCommunicateFlag = True
 
             Else
                 ' When not reading, no port is opened. The new module is contacted on the next
@@ -607,11 +607,11 @@ Partial Public Class Form1
 
         ' Checking the box pauses full polling in Timer1, and unchecking resumes it.
         If CheckBox1.Checked Then
-            boolCommnucateflag = False
+            boolCommunicateFlag = False
 
         Else
 
-            boolCommnucateflag = True
+            boolCommunicateFlag = True
         End If
 
     End Sub

@@ -261,9 +261,9 @@ Partial Public Class Form1
                 MsgBox("Please select data logging directory!", MsgBoxStyle.Critical)
                 Exit Sub
             End If
-            strID = 0
+            intID = 0
             boolIsCellDiffOver = False
-            strBatterySN = 0
+            intBatterySN = 0
             Try
                 ' GetValue is expected to throw when the key is missing. The catch then writes
                 ' default values for both keys before they are read below.
@@ -320,16 +320,16 @@ Partial Public Class Form1
                     paramcom.Write(paramBattery.ModelReadSend)
                     If paramcom.Read(9) <> -1 Then
                         If paramBattery.ModelReadReturn(paramcom.InputStream) Then
-                            strID += (intLoop + 1).ToString
+                            intID += (intLoop + 1).ToString
 
-                            If strCurrentID = strID Then
+                            If strCurrentID = intID Then
                                 m_model = paramBattery.MODEL
                                 ' The port is closed on a match so that the start branch below can
                                 ' repeat the wakeup at 9600 baud.
                                 paramcom.Close()
                                 Exit For
                             Else
-                                strID = 0
+                                intID = 0
                             End If
                         End If
                     End If
@@ -339,7 +339,7 @@ Partial Public Class Form1
             Next
             ' If no address matched, or the matched module gave no model, the outer handler closes
             ' the port, resets the button and shows this message.
-            If strID = 0 Or m_model = "" Then
+            If intID = 0 Or m_model = "" Then
                 Throw New Exception("Please check the Com Port or ModuleID")
             End If
 
@@ -365,13 +365,13 @@ Partial Public Class Form1
             If ButtonRead.Text = "Stop Read" Then
                 If Button7.Text = "DataRecording" Then
                     Button7.Text = "Single Sample"
-                    strCurrentStatus = False
+                    boolCurrentStatus = False
                     Button7.BackColor = System.Drawing.Color.Empty
                 End If
                 If Button4.Text = "Stop Record" Then
                     Timer2.Enabled = False
                     Button4.Text = "Record Continuously"
-                    strCurrentStatus = False
+                    boolCurrentStatus = False
                     Button4.BackColor = System.Drawing.Color.Empty
                 End If
 
@@ -501,7 +501,7 @@ Partial Public Class Form1
                 paramcom.Write(paramBattery.ExitCalibrationMode)
                 paramBattery.MODE = strVoltNO
 
-                strCurrentStatus = False
+                boolCurrentStatus = False
                 strErrorMessage = ""
 
                 ' Polling starts only after wakeup, balancing and the calibration exit have all
@@ -510,7 +510,7 @@ Partial Public Class Form1
 
                 ' The COM port is saved only after a successful start.
                 m_settings.SetValue("COMPORT", strCurrentCOM)
-                boolCommnucateflag = True
+                boolCommunicateFlag = True
 
             End If
 
@@ -602,9 +602,9 @@ Partial Public Class Form1
                     strCellVolt(2) = paramBattery.VOLT3
                     strCellVolt(3) = paramBattery.VOLT4
                     strModuleV = paramBattery.VOLTS
-                    strCellVoltDiff = paramBattery.CellVoltage_Max - paramBattery.CellVoltage_Min
-                    strCellVoltMin = paramBattery.CellVoltage_Min
-                    strCellVoltMax = paramBattery.CellVoltage_Max
+                    intCellVoltDiff = paramBattery.CellVoltage_Max - paramBattery.CellVoltage_Min
+                    intCellVoltMin = paramBattery.CellVoltage_Min
+                    intCellVoltMax = paramBattery.CellVoltage_Max
                     TxtStatusV1.Text = paramBattery.VOLT1
                     TxtStatusV2.Text = paramBattery.VOLT2
                     TxtStatusV3.Text = paramBattery.VOLT3
@@ -624,14 +624,14 @@ Partial Public Class Form1
                     End If
 
                     TxtStatusMV.Text = paramBattery.VOLTS
-                    TxtStatusVD.Text = strCellVoltDiff
-                    txtCellMin.Text = strCellVoltMin
-                    txtCellMax.Text = strCellVoltMax
+                    TxtStatusVD.Text = intCellVoltDiff
+                    txtCellMin.Text = intCellVoltMin
+                    txtCellMax.Text = intCellVoltMax
 
 
                     ' The spread is max minus min. For example, 3350 - 3310 = 40, which is
-                    ' compared with strStandardVD. A value equal to the limit passes.
-                    If strCellVoltDiff > strStandardVD Then
+                    ' compared with intStandardVD. A value equal to the limit passes.
+                    If intCellVoltDiff > intStandardVD Then
                         TxtStatusVD.BackColor = Color.Pink
                         strVoltDiffStatus = "FAIL"
                     Else
@@ -639,8 +639,8 @@ Partial Public Class Form1
                         strVoltDiffStatus = "PASS"
                     End If
 
-                    ' A minimum equal to strStandardCellMin passes. Only a lower value fails.
-                    If strCellVoltMin < strStandardCellMin Then
+                    ' A minimum equal to intStandardCellMin passes. Only a lower value fails.
+                    If intCellVoltMin < intStandardCellMin Then
                         txtCellMin.BackColor = Color.Pink
                         strVoltMinStatus = "FAIL"
                     Else
@@ -650,7 +650,7 @@ Partial Public Class Form1
 
                     ' The maximum only colours the field. Unlike the spread and the minimum, it
                     ' has no PASS/FAIL string.
-                    If strCellVoltMax > strStandardCellMax Then
+                    If intCellVoltMax > intStandardCellMax Then
                         txtCellMax.BackColor = Color.Pink
                     Else
                         txtCellMax.BackColor = Color.GreenYellow

@@ -17,8 +17,8 @@ Partial Public Class Form1
             If paramcom.Read(23) <> -1 Then
 
                 If paramBattery.SNSOCReadReturn(paramcom.InputStream) Then
-                    TxtVrefN.Text = paramBattery.VerfN
-                    TxtVrefP.Text = paramBattery.VerfP
+                    TxtVrefN.Text = paramBattery.VrefN
+                    TxtVrefP.Text = paramBattery.VrefP
                     TxtGainN.Text = paramBattery.GainN
                     TxtGainP.Text = paramBattery.GainP
                     ' SOC is rounded to two decimals for display. For example, 87.456 shows as
@@ -26,10 +26,10 @@ Partial Public Class Form1
                     TxtSOC.Text = Math.Round(paramBattery.SOC, 2)
                     TxtCurrent.Text = paramBattery.CURRENT
                     txtModel.Text = paramBattery.MODEL
-                    strBatterySN = paramBattery.SN
+                    intBatterySN = paramBattery.SN
                     ' The serial number is zero-padded to five digits. For example, 42 shows as
                     ' 00042.
-                    TxtSN.Text = strBatterySN.ToString("00000")
+                    TxtSN.Text = intBatterySN.ToString("00000")
                     ' A powder-blue box marks a cell that is currently being balanced, and white
                     ' marks one that is not.
                     If paramBattery.Bal_Cell_1 = True Then
@@ -136,8 +136,8 @@ Partial Public Class Form1
             If paramcom.Read(51) <> -1 Then
 
                 If paramBattery.BatteryVersionReturn(paramcom.InputStream) Then
-                    Txtdate.Text = paramBattery.Version
-                    txtFWTime.Text = paramBattery.BuildRevision
+                    Txtdate.Text = paramBattery.FirmwareDate
+                    txtFWTime.Text = paramBattery.FirmwareTime
                     TxtRev.Text = paramBattery.Revision
                 Else
                     Throw New Exception("Read Battery Version  Error!")
@@ -284,12 +284,12 @@ Partial Public Class Form1
     ''' <summary>
     ''' Errors raised here are caught and dropped, so the caller never sees a cycle-count failure.
     ''' </summary>
-    Private Sub ReadCalCycleCount(ByVal paracom As RS232, ByVal paramBattery As Communication)
+    Private Sub ReadCalCycleCount(ByVal paramcom As RS232, ByVal paramBattery As Communication)
         Try
-            paracom.Write(paramBattery.BatteryCycleRead)
-            If paracom.Read(11) <> -1 Then
+            paramcom.Write(paramBattery.BatteryCycleRead)
+            If paramcom.Read(11) <> -1 Then
 
-                If paramBattery.BatteryCycleReturn(paracom.InputStream) = True Then
+                If paramBattery.BatteryCycleReturn(paramcom.InputStream) = True Then
                     TextChrgDischgCycle.Text = paramBattery.NumChargeDischargeCycle
                     TextCalCnt.Text = paramBattery.NumHardwareCalibration
                 Else
@@ -305,12 +305,12 @@ Partial Public Class Form1
     ''' <summary>
     ''' Errors raised here are caught and dropped, in the same way as in ReadCalCycleCount.
     ''' </summary>
-    Private Sub ReadMaximums(ByVal paracom As RS232, ByVal paramBattery As Communication)
+    Private Sub ReadMaximums(ByVal paramcom As RS232, ByVal paramBattery As Communication)
         Try
-            paracom.Write(paramBattery.BatteryMaximumRead)
-            If paracom.Read(21) <> -1 Then
+            paramcom.Write(paramBattery.BatteryMaximumRead)
+            If paramcom.Read(21) <> -1 Then
 
-                If paramBattery.BatteryMaximumReturn(paracom.InputStream) = True Then
+                If paramBattery.BatteryMaximumReturn(paramcom.InputStream) = True Then
                     TextMaxLifeTemp.Text = paramBattery.MaxBattLifeTemperature
                     TextMinLifeTemp.Text = paramBattery.MinBattLifeTemperature
                     TextMaxCellVolt.Text = paramBattery.MaximumCellVolt
@@ -333,12 +333,12 @@ Partial Public Class Form1
     ''' A parse failure or a missing reply is rethrown. From ReadRev2Data this stops ReadEventLog2
     ''' and the balancing display from running.
     ''' </summary>
-    Private Sub ReadEventLog(ByVal paracom As RS232, ByVal paramBattery As Communication)
+    Private Sub ReadEventLog(ByVal paramcom As RS232, ByVal paramBattery As Communication)
         Try
-            paracom.Write(paramBattery.EventLogRead())
-            If paracom.Read(30) <> -1 Then
+            paramcom.Write(paramBattery.EventLogRead())
+            If paramcom.Read(30) <> -1 Then
 
-                If paramBattery.EventLogReturn(paracom.InputStream) = True Then
+                If paramBattery.EventLogReturn(paramcom.InputStream) = True Then
                     TextNumMaxTemp.Text = paramBattery.HTLimit
                     TextNumMinTemp.Text = paramBattery.LTLimit
                     TextMaxDischgCurr.Text = paramBattery.MaxDschrgCurrent
@@ -369,12 +369,12 @@ Partial Public Class Form1
     ''' The fault-duration and reset-count fields are updated only when the full reply arrives and
     ''' parses. Otherwise they keep their previous text.
     ''' </summary>
-    Private Sub ReadEventLog2(ByVal paracom As RS232, ByVal paramBattery As Communication)
+    Private Sub ReadEventLog2(ByVal paramcom As RS232, ByVal paramBattery As Communication)
 
         Try
-            paracom.Write(paramBattery.EventLog2Read())
-            If paracom.Read(43) <> -1 Then
-                If paramBattery.EventLog2Return(paracom.InputStream) = True Then
+            paramcom.Write(paramBattery.EventLog2Read())
+            If paramcom.Read(43) <> -1 Then
+                If paramBattery.EventLog2Return(paramcom.InputStream) = True Then
                     txtUVTime.Text = paramBattery.Fault_UV_S.ToString
                     txtOVTime.Text = paramBattery.Fault_OV_S.ToString
                     txtOCCTime.Text = paramBattery.Fault_OCC_S.ToString

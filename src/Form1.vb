@@ -58,12 +58,12 @@ Partial Public Class Form1
     Friend WithEvents TextResetCnt As TextBox
 
     ''' <summary>
-    ''' Despite the str prefix, these three hold Integer values. They start at 0, so an unset
-    ''' difference, minimum or maximum reads the same as a real zero.
+    ''' These three start at 0, so an unset difference, minimum or maximum reads the same as a
+    ''' real zero.
     ''' </summary>
-    Private strCellVoltDiff As Integer
-    Private strCellVoltMin As Integer
-    Private strCellVoltMax As Integer
+    Private intCellVoltDiff As Integer
+    Private intCellVoltMin As Integer
+    Private intCellVoltMax As Integer
 
 
     Private strModuleV As String
@@ -79,9 +79,9 @@ Partial Public Class Form1
     Private strCurrentID As String
     Private strCurrentCOM As String
 
-    Private strStandardVD As Integer
-    Private strStandardCellMin As Integer
-    Private strStandardCellMax As Integer
+    Private intStandardVD As Integer
+    Private intStandardCellMin As Integer
+    Private intStandardCellMax As Integer
 
     Private m_model As String
     Private strLastCom As String
@@ -89,7 +89,7 @@ Partial Public Class Form1
     ''' As an Integer, this value loses any leading zeros of a serial number. It also cannot hold a
     ''' number above 2,147,483,647.
     ''' </summary>
-    Private strBatterySN As Integer
+    Private intBatterySN As Integer
 
     Private strPCBATempVerify As String
 
