@@ -63,7 +63,6 @@ Partial Public Class Form1
             Timer2.Enabled = False
             Me.Button4.Text = "RecordData"
             MsgBox(ex.Message, MsgBoxStyle.Critical)
-        Finally
         End Try
     End Sub
 
@@ -90,7 +89,7 @@ Partial Public Class Form1
 
             Dim c As Char
             Dim strNumber As String
-            strNumber = TxtCalTemp.Text.ToString
+            strNumber = TxtCalTemp.Text
 
             Dim ix As Integer
             ' Only digit characters pass, so negative and fractional reference temperatures are
@@ -120,8 +119,7 @@ Partial Public Class Form1
             If Int(Val(TxtCalTemp.Text)) <> CDbl(TxtCalTemp.Text.Trim) Then
                 Exit Sub
             End If
-            Dim msgboxResult As DialogResult = MessageBox.Show("The module(s) MUST have been allowed to thermally stabilize prior to calibration.Failure to permit thermal stablilisation will result in incorrect temperature reading & system operation!", "Undo", MessageBoxButtons.OKCancel, MessageBoxIcon.Question)
-            If msgboxResult = DialogResult.Cancel Then
+            If MessageBox.Show("The module(s) MUST have been allowed to thermally stabilize prior to calibration.Failure to permit thermal stablilisation will result in incorrect temperature reading & system operation!", "Undo", MessageBoxButtons.OKCancel, MessageBoxIcon.Question) = DialogResult.Cancel Then
                 Exit Sub
             End If
             Me.Cursor = Cursors.WaitCursor
@@ -147,7 +145,7 @@ Partial Public Class Form1
                     If bln = True Then
                         paramcom.Write(paramBattery.EnterCalibrationMode(address))
                         ' The reference goes out in hundredths of a degree, so 25 is sent as 2500.
-                        paramcom.Write(paramBattery.SendTempData(CSng(Val(TxtCalTemp.Text) * 100), address))
+                        paramcom.Write(paramBattery.SendTempData(Val(TxtCalTemp.Text) * 100, address))
                         paramcom.Write(paramBattery.CalibrateTemp(address))
                         paramcom.Write(paramBattery.ExitCalibrationMode(address))
                         ReadBatteryTemperatureVerify(paramcom, paramBattery)
@@ -155,16 +153,16 @@ Partial Public Class Form1
                         ' For a reference of 25 that is 2400 to 2600. Outside it, the four-frame
                         ' sequence is sent three more times and the reading is checked again; still
                         ' outside, the run stops and reports the failure.
-                        If CDbl(strPCBATempVerify) > Val(Val(TxtCalTemp.Text) + 1) * 100 Or CDbl(strPCBATempVerify) < Val(Val(TxtCalTemp.Text) - 1) * 100 Then 'Calibration checks
+                        If CDbl(strPCBATempVerify) > (Val(TxtCalTemp.Text) + 1) * 100 Or CDbl(strPCBATempVerify) < (Val(TxtCalTemp.Text) - 1) * 100 Then 'Calibration checks
                             Dim i As Integer
                             For i = 0 To 2
                                 paramcom.Write(paramBattery.EnterCalibrationMode(address))
-                                paramcom.Write(paramBattery.SendTempData(CSng(Val(TxtCalTemp.Text) * 100), address))
+                                paramcom.Write(paramBattery.SendTempData(Val(TxtCalTemp.Text) * 100, address))
                                 paramcom.Write(paramBattery.CalibrateTemp(address))
                                 paramcom.Write(paramBattery.ExitCalibrationMode(address))
                             Next i
                             ReadBatteryTemperatureVerify(paramcom, paramBattery)
-                            If CDbl(strPCBATempVerify) > Val(Val(TxtCalTemp.Text) + 1) * 100 Or CDbl(strPCBATempVerify) < Val(Val(TxtCalTemp.Text) - 1) * 100 Then
+                            If CDbl(strPCBATempVerify) > (Val(TxtCalTemp.Text) + 1) * 100 Or CDbl(strPCBATempVerify) < (Val(TxtCalTemp.Text) - 1) * 100 Then
                                 Throw New Exception("Temperature calibration Failed!")
                             End If
                         End If
@@ -194,7 +192,7 @@ Partial Public Class Form1
 
 #End Region
 
-#Region "Caliabration"
+#Region "Calibration"
 
     Private Sub GroupBox3_Enter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles GroupBox3.Enter
 
@@ -237,10 +235,9 @@ Partial Public Class Form1
                     paramcom.Write(paramBattery.ModelReadSend())
                     If paramcom.Read(9) <> -1 Then
                         If paramBattery.ModelReadReturn(paramcom.InputStream) = True Then
-                            ' intID was reset to 0 above, and adding a numeric string to an
-                            ' Integer adds the numbers, so intID ends up as the 1-based ID. For
+                            ' intID was reset to 0 above, so it ends up as the 1-based ID. For
                             ' example, address 4 gives 5.
-                            intID = intID + (address + 1).ToString
+                            intID = intID + address + 1
                             m_model = paramBattery.MODEL
                             Exit For
                         End If
@@ -290,7 +287,7 @@ Partial Public Class Form1
                 paramBattery.BatteryBalanceReturn(paramcom.InputStream)
             End If
         Catch ex As Exception
-            MsgBox(ex.Message.ToString)
+            MsgBox(ex.Message)
         End Try
     End Sub
 
@@ -301,7 +298,6 @@ Partial Public Class Form1
     Private Sub bttnScan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bttnScan.Click
         Dim intIndex As Integer
         Dim address As Integer
-        Dim n As Integer
 
         Dim num_modules As Integer
 
@@ -418,17 +414,16 @@ Partial Public Class Form1
                 ' is intIndex + 1.
                 Me.txtNumMod.Text = (intIndex + 1).ToString
                 If intIndex = 0 Then
-                    MessageBox.Show("System scan complete. Found " & txtNumMod.Text.ToString & " module.")
+                    MessageBox.Show("System scan complete. Found " & txtNumMod.Text & " module.")
                 Else
-                    MessageBox.Show("System scan complete. Found " & txtNumMod.Text.ToString & " modules.")
+                    MessageBox.Show("System scan complete. Found " & txtNumMod.Text & " modules.")
                 End If
 
 
             End If
 
             If num_modules > 0 Then
-                n = MessageBox.Show("Found Modules in Calibration Mode.  Do you want to exit the calibration mode of these modules?", "Calibration Mode Error", MessageBoxButtons.YesNo, MessageBoxIcon.Error)
-                If (n = Windows.Forms.DialogResult.Yes) Then
+                If MessageBox.Show("Found Modules in Calibration Mode.  Do you want to exit the calibration mode of these modules?", "Calibration Mode Error", MessageBoxButtons.YesNo, MessageBoxIcon.Error) = Windows.Forms.DialogResult.Yes Then
                     ' The port was already closed above. This routine reopens it, sends the wakeup
                     ' again and rebuilds the grid from scratch.
                     system_exit_calibration_mode()

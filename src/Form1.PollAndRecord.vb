@@ -138,7 +138,7 @@ Partial Public Class Form1
         Catch ex As Exception
             Button7.BackColor = System.Drawing.Color.Empty
             Button7.Text = "Single Sample"
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
 
         ' Polling is resumed even when recording failed, unless CheckBox1 pauses it.
@@ -224,7 +224,7 @@ Partial Public Class Form1
                     TxtError.Text = "No Error!"
 
                 Else
-                    TxtError.Text = strErrorMessage.ToString
+                    TxtError.Text = strErrorMessage
                     TxtError.BackColor = Color.Pink
 
                 End If
@@ -294,7 +294,7 @@ Partial Public Class Form1
 
                 ' Fields are joined without quoting, so a comma inside any text box moves every
                 ' later column in the row.
-                strline = Format(Now(), "MM/dd/yyyy HH:mm:ss.fff").ToString & "," & txtModel.Text & "," & TxtSN.Text & "," _
+                strline = Format(Now(), "MM/dd/yyyy HH:mm:ss.fff") & "," & txtModel.Text & "," & TxtSN.Text & "," _
                 & ComboBoxModuleID.Text & "," & TxtStatusTemp1.Text & "," & TxtStatusTemp2.Text & "," & TxtStatusTemp3.Text & "," & TxtStatusTemp4.Text & "," & TxtStatusTemp5.Text & "," & TxtStatusTemp6.Text & "," & TxtStatusPCBA.Text & "," & TxtCurrent.Text & ""
               
                 ' Any strVoltNO other than 4 or 6 writes no cell columns at all, and every later
@@ -363,10 +363,8 @@ Partial Public Class Form1
             FolderBrowserDialog1.SelectedPath = Application.StartupPath
             FolderBrowserDialog1.Description = "Select path of recording data "
 
-            Dim result As DialogResult = FolderBrowserDialog1.ShowDialog()
-
-            If (result = DialogResult.OK) Then
-                TxtPath.Text = FolderBrowserDialog1.SelectedPath.ToString
+            If FolderBrowserDialog1.ShowDialog() = DialogResult.OK Then
+                TxtPath.Text = FolderBrowserDialog1.SelectedPath
 
             End If
 
@@ -551,7 +549,7 @@ Partial Public Class Form1
 
             End If
 
-            Dim str As String = TxtCalTemp.Text.ToString
+            Dim str As String = TxtCalTemp.Text
             Dim c As Char
             ' Only digits are accepted, so "-5" and "25.5" are rejected.
             For i = 0 To str.Length - 1
@@ -618,7 +616,6 @@ Partial Public Class Form1
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         Dim i As Integer
-        Dim interval As Integer
         Dim str As String
 
 
@@ -652,7 +649,7 @@ Partial Public Class Form1
             End If
 
             ' Check that the interval contains digits only
-            str = TxtInterval.Text.ToString
+            str = TxtInterval.Text
 
             Dim c As Char
             ' Digits only, so "1.5" and "-1" are rejected.
@@ -686,8 +683,7 @@ Partial Public Class Form1
                 Timer2.Enabled = True
                 ' The timer takes milliseconds. 5 gives 5000, and the maximum 36000 gives
                 ' 36,000,000, which fits an Integer.
-                interval = CDbl(TxtInterval.Text) * 1000
-                Timer2.Interval = interval
+                Timer2.Interval = CDbl(TxtInterval.Text) * 1000
                 Button4.Text = "Stop Record"
                 Button4.BackColor = System.Drawing.Color.YellowGreen
             End If

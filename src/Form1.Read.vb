@@ -95,9 +95,6 @@ Partial Public Class Form1
             TxtT6.BackColor = System.Drawing.Color.Empty
 
 
-            If strTempNO <= 6 Then
-            End If
-
             TxtPCBA.Text = "2950"
             TxtPCBA.BackColor = System.Drawing.Color.Empty
 
@@ -134,10 +131,6 @@ Partial Public Class Form1
             TxtStatusTemp6.Text = ""
             TxtStatusTemp6.BackColor = System.Drawing.Color.Empty
 
-
-            If strTempNO <= 6 Then
-
-            End If
 
             TxtStatusPCBA.Text = ""
             TxtStatusPCBA.BackColor = System.Drawing.Color.Empty
@@ -320,7 +313,7 @@ Partial Public Class Form1
                     paramcom.Write(paramBattery.ModelReadSend)
                     If paramcom.Read(9) <> -1 Then
                         If paramBattery.ModelReadReturn(paramcom.InputStream) Then
-                            intID += (intLoop + 1).ToString
+                            intID += intLoop + 1
 
                             If strCurrentID = intID Then
                                 m_model = paramBattery.MODEL
@@ -543,7 +536,7 @@ Partial Public Class Form1
             CheckBox7.Enabled = False
             Button8.Enabled = False
             ButtonRead.BackColor = System.Drawing.Color.Empty
-            MsgBox(GuiEx.Message.ToString, MsgBoxStyle.Critical)
+            MsgBox(GuiEx.Message, MsgBoxStyle.Critical)
         Finally
             ' This also runs on the early Exit Sub returns above, so the wait cursor is always
             ' cleared.
@@ -596,7 +589,6 @@ Partial Public Class Form1
             ' A voltage reply is 25 bytes. Read returns -1 when it does not arrive.
             If paramcom.Read(25) <> -1 Then
                 If paramBattery.VoltReturn(paramcom.InputStream) Then
-                    Dim i As Integer = 0
                     strCellVolt(0) = paramBattery.VOLT1
                     strCellVolt(1) = paramBattery.VOLT2
                     strCellVolt(2) = paramBattery.VOLT3
@@ -674,7 +666,6 @@ Partial Public Class Form1
             ' temperature.
             If paramcom.Read(21) <> -1 Then
                 If paramBattery.TempReturn(paramcom.InputStream) Then
-                    Dim i As Integer = 0
 
                     strCellTemp(0) = paramBattery.TEMP1
                     strCellTemp(1) = paramBattery.TEMP2
@@ -711,7 +702,6 @@ Partial Public Class Form1
             paramcom.Write(paramBattery.TempRead)
             If paramcom.Read(21) <> -1 Then
                 If paramBattery.TempReturn(paramcom.InputStream) Then
-                    Dim i As Integer = 0
                     strPCBATempVerify = paramBattery.TEMPPCB
 
                 Else

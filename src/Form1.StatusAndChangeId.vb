@@ -76,7 +76,7 @@ Partial Public Class Form1
                 Throw New Exception("Read SOC Error!")
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message.ToString)
+            Throw New Exception(ex.Message)
         End Try
     End Sub
 
@@ -100,7 +100,7 @@ Partial Public Class Form1
                 Throw New Exception("Read SOC Error!")
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message.ToString)
+            Throw New Exception(ex.Message)
         End Try
     End Sub
 
@@ -122,7 +122,7 @@ Partial Public Class Form1
                 Throw New Exception("Read SOC Error!")
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message.ToString)
+            Throw New Exception(ex.Message)
         End Try
     End Sub
 
@@ -146,7 +146,7 @@ Partial Public Class Form1
                 Throw New Exception("Read Battery Version  Error!")
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message.ToString)
+            Throw New Exception(ex.Message)
         End Try
 
     End Sub
@@ -165,7 +165,7 @@ Partial Public Class Form1
                 End If
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message.ToString)
+            Throw New Exception(ex.Message)
         End Try
     End Sub
 
@@ -211,7 +211,7 @@ Partial Public Class Form1
                 End If
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message.ToString)
+            Throw New Exception(ex.Message)
         End Try
     End Sub
 
@@ -361,7 +361,7 @@ Partial Public Class Form1
                 Throw New Exception("Read Event Log Error!")
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message.ToString)
+            Throw New Exception(ex.Message)
         End Try
     End Sub
 
@@ -390,7 +390,7 @@ Partial Public Class Form1
                 Throw New Exception("Read Event Log 2 Error")
             End If
         Catch ex As Exception
-            Throw New Exception(ex.Message.ToString)
+            Throw New Exception(ex.Message)
         End Try
 
     End Sub
@@ -577,7 +577,7 @@ Partial Public Class Form1
             paramcom.Close()
         Catch ex As Exception
             paramcom.Close()
-            MsgBox(ex.Message.ToString, MsgBoxStyle.Critical)
+            MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
 

@@ -51,7 +51,7 @@ Public Class Settings
             Exists = True
             ' Exists depends on GetValue throwing, so a missing file or unreadable XML also
             ' returns False.
-            Dim strDummy As String = GetValue(paramStrSettingName)
+            GetValue(paramStrSettingName)
         Catch
             Exists = False
         End Try
